@@ -148,10 +148,10 @@ Public Class frmExcelList
             Exit Sub
         End If
         lblStatusMessage.Text = objGrid.Item(COL_FILEFULL, objGrid.CurrentCell.RowIndex).Value
-        ' Process.Start with a file path opens it in the program associated with its extension.
+        ' Explorer opens the file in the program associated with its extension.
         Try
             'プロセスでExcel開く
-            Process.Start(objGrid.Item(COL_FILEFULL, objGrid.CurrentCell.RowIndex).Value)
+            pExecuteFile(objGrid.Item(COL_FILEFULL, objGrid.CurrentCell.RowIndex).Value)
         Catch ex As Exception
             Dim strMessage As String
             strMessage = "指定ファイルを開けませんでした." & vbCrLf & ex.Message
@@ -300,7 +300,8 @@ Public Class frmExcelList
                 Case COL_変更日
                     column.Width = CInt(objGraph.MeasureString(strWork, Me.Font).Width * 2) '列幅をピクセルからヘッダーからの
                 Case COL_FILEFULL
-                    column.Width = 0                                                                         '列幅をピクセルからヘッダーからの
+                    ' Width can't go below MinimumWidth, so the full-name column is hidden instead.
+                    column.Visible = False                                                                   '非表示
                     objGrid.Columns(column.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 Case Else
                     objGrid.Columns(column.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -380,7 +381,7 @@ Public Class frmExcelList
         LstFile.Sorted = True
         'プログレスバー設定
         objProgressBar.Minimum = 0
-        objProgressBar.Maximum = LstFile.Items.Count - 1
+        objProgressBar.Maximum = Math.Max(0, LstFile.Items.Count - 1)
         '
         Call pShowMessageLabel(Me, lblMessage, True, "属性の取得中です...")
         '
@@ -415,6 +416,7 @@ Public Class frmExcelList
             objGrid.Item(COL_変更日, intGridRow).Value = infFile.DateWrite                              '変更日
             objGrid.Item(COL_FILEFULL, intGridRow).Value = strFileName                                  'ファイル名
             'DSO情報の取得
+            infDSOFiles = New pinfDSOFile
             enumReturnCode = pDSOGetFileProperty(strFileName, infDSOFiles)
             If enumReturnCode = eRetCode.failed Then
                 'エラー処理
@@ -463,7 +465,7 @@ Public Class frmExcelList
         'プログレスバー設定
         objProgressBar.Minimum = 0
         ' With zero rows the loop below never runs.
-        objProgressBar.Maximum = objGrid.RowCount - 1
+        objProgressBar.Maximum = Math.Max(0, objGrid.RowCount - 1)
         Call pShowMessageLabel(Me, lblMessage, True, "処理中です...")
         '-----------------------------------------------------------------------
         For intGridRow = 0 To objGrid.RowCount - 1
@@ -497,6 +499,8 @@ Public Class frmExcelList
                     ' afterwards.
                     infFile = pGetFileInfo(strFileName, False)
                 End If
+                ' A forced read-only file is made writable for the write and read-only again below.
+                If bolfReadOnly = True Then pRetVal = pFile2SetNotReadOnly(strFileName)
                 '一括設定
                 infDSOFiles.bolSetSpace = True
                 infDSOFiles.strTitle = objGrid.Item(COL_タイトル, intGridRow).Value           'タイトル
@@ -574,7 +578,7 @@ Public Class frmExcelList
         objProgressBar.Visible = True
         'プログレスバー設定
         objProgressBar.Minimum = 0
-        objProgressBar.Maximum = objGrid.RowCount - 1
+        objProgressBar.Maximum = Math.Max(0, objGrid.RowCount - 1)
         Call pShowMessageLabel(Me, lblMessage, True, "処理中です...")
         '----------------------------------------------------------------------
         For intGridRow = 0 To objGrid.RowCount - 1

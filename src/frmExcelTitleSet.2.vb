@@ -102,7 +102,40 @@ Err_EndSub:
 
 
     Private Sub CmdDelete_Click(sender As System.Object, e As System.EventArgs) Handles CmdDelete.Click
+        Dim strName As String = basComm.pIn2String(CmbProjectName.Text, False, "")
+        Dim strPath As String
 
+        ' Only a saved setting is deleted; the blank entry and <新規設定> are none.
+        If strName = "" Or strName = mMSG_NEW Or CmbProjectName.Items.IndexOf(strName) = -1 Then
+            GoTo Exit_Sub
+        End If
+
+        Dim vmsgret As MsgBoxResult
+        vmsgret = MsgBox("設定を削除します." & vbCrLf & strName, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "確認")
+        If vmsgret <> MsgBoxResult.Yes Then
+            GoTo Exit_Sub
+        End If
+
+        CmbProjectName.Items.Remove(strName)
+        GetSetProjectNameList(basComm.eGetSave.eSave)   'プロジェクト名のリストを保存
+
+        '設定のフォルダを削除
+        strPath = basFile.pAdd_PathFile(basFile.pGetPath2NasubyAppSettingExeRoute(), strName)
+        Try
+            For Each strFile As String In {"ControlSetting.ini", "Folder.lst", "Sheet.lst"}
+                File.Delete(basFile.pAdd_PathFile(strPath, strFile))
+            Next
+            Directory.Delete(strPath)
+        Catch ex As Exception
+            Debug.Print(ex.Message)
+        End Try
+
+        ' No setting is current any more, so no later switch or close writes the deleted one back.
+        mstrPrevName = ""
+        CmbProjectName.SelectedIndex = 0
+        SetDefault()
+
+Exit_Sub:
     End Sub
 
     Private Sub frmExcelHeaderFooter_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -243,7 +276,7 @@ Err_EndSub:
         Dim vobjFileName() As String = e.Data.GetData(DataFormats.FileDrop)
         Dim vintCount As Integer
         Dim vintCountFolder As Integer
-        Dim vfAttr As System.IO.FileAttributes = System.IO.File.GetAttributes("C:\")
+        Dim vfAttr As System.IO.FileAttributes = System.IO.FileAttributes.Normal
 
         Dim vstrErr1 As String = "ファイルは追加できません."
 
@@ -500,7 +533,7 @@ Exit_Sub:
 
         ' The list form gets copies of these flags. It is modal and disposed right after it
         ' closes.
-        frmobjExcelList.ChkDateUpdate.Checked = rdoDateUpDate.Checked   '最終更新日の日付を書き換え
+        frmobjExcelList.ChkDateUpdate.Checked = rdoNotDateUpdate.Checked   '最終更新日の日付を変更しない
         frmobjExcelList.ChkReadOnly.Checked = ChkReadOnly.Checked   '読み取り専用 
 
         frmobjExcelList.ShowDialog(Me)
@@ -587,7 +620,7 @@ Exit_Sub:
 
     Private Sub CmdHelp_Click(sender As Object, e As EventArgs) Handles CmdHelp.Click
         Try
-            System.Diagnostics.Process.Start(basFile.pAdd_PathFile(basFile.pGetExePath(), "MELTEVIA.pdf"))
+            basFile.pExecuteFile(basFile.pAdd_PathFile(basFile.pGetExePath(), "MELTEVIA.pdf"))
         Catch ex As Exception
             Dim vstrErr1 As String = "指定ファイルを開けませんでした." & vbCrLf & ex.Message
             MsgBox(vstrErr1, MsgBoxStyle.Critical, "確認")
