@@ -174,6 +174,7 @@ Public Class FileListTests
                                     frmList.objGrid.CurrentCell = frmList.objGrid.Item(COL_ファイル名, 0)
                                     Raise(frmList.objGrid, "OnRowEnter", New DataGridViewCellEventArgs(COL_ファイル名, 0))
                                     frmList.objMenuOpenExcel.PerformClick()
+                                    Opened(1)
                                     frmList.objMenuOpenFolder.PerformClick()
                                     Assert.Equal({Book("a.xlsx"), Path.Combine(Root, "books")}, Opened(2))
 

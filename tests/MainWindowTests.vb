@@ -283,6 +283,7 @@ Public Class MainWindowTests
                 frmMain.objMenuFileOpenFile.PerformClick()
                 frmMain.LstLog.SelectedIndex = 1
                 frmMain.objMenuFileOpenFile.PerformClick()
+                Opened(1)
                 frmMain.objMenuFileOpenFolder.PerformClick()
                 Assert.Equal({strFile, Path.GetDirectoryName(strFile)}, Opened(2))
 
