@@ -71,8 +71,8 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Sub Save()
             If mReadOnly Then Throw New System.IO.IOException("Opened read-only: " & mFile)
-            For Each objSheet As Worksheet In Sheets
-                objSheet.PageSetup.Apply(mBook.GetSheetAt(Sheets.IndexOf(objSheet)))
+            For intIdx As Integer = 0 To Sheets.Count - 1
+                Sheets(intIdx).PageSetup.Apply(mBook.GetSheetAt(intIdx))
             Next
             SaveWorkbook(mBook, mFile)
             Saved = True
