@@ -29,8 +29,9 @@ Module basDSOFiledll
         If pRetVal = eRetCode.failed Then
             Exit Function
         End If
+        Dim infDso As OleDocumentPropertiesClass = Nothing
         Try
-            Dim infDso As New OleDocumentPropertiesClass
+            infDso = New OleDocumentPropertiesClass
 
             infDso.Open(strfile, False)
 
@@ -52,10 +53,11 @@ Module basDSOFiledll
                     pDSOGetFileProperty = eRetCode.ok
                 End If
             End With
-            ' Not reached when a read throws.
-            infDso.Close()
         Catch ex As Exception
             rinfRro.strErrMsg = ex.Message
+        Finally
+            ' Closed also when a read throws.
+            If infDso IsNot Nothing Then infDso.Close()
         End Try
 
     End Function
@@ -67,18 +69,17 @@ Module basDSOFiledll
     ''' </summary>
     Public Function pDSOSetFileProperty(ByVal strFile As String, ByRef infPro As pinfDSOFile) As eRetCode
         pDSOSetFileProperty = eRetCode.failed
+        Dim objInf As OleDocumentPropertiesClass = Nothing
         Try
-            Dim objInf As New OleDocumentPropertiesClass
+            objInf = New OleDocumentPropertiesClass
             objInf.Open(strFile, False)
 
             With objInf
 
-                ' A field that converts to "" is skipped, so the file keeps its stored value and
-                ' this call never clears a property.
+                ' With bolSetSpace a field that converts to "" clears the property; without it the
+                ' field is skipped and the file keeps its stored value.
                 If infPro.bolSetSpace = True Then
-                    If pIn2String(infPro.strTitle) <> "" Then
-                        .SummaryProperties.Title = pIn2String(infPro.strTitle)
-                    End If
+                    .SummaryProperties.Title = pIn2String(infPro.strTitle)
                 Else
                     If pIn2String(infPro.strTitle) <> "" Then
                         .SummaryProperties.Title = pIn2String(infPro.strTitle)
@@ -86,9 +87,7 @@ Module basDSOFiledll
                 End If
 
                 If infPro.bolSetSpace = True Then
-                    If pIn2String(infPro.strSubject) <> "" Then
-                        .SummaryProperties.Subject = pIn2String(infPro.strSubject)
-                    End If
+                    .SummaryProperties.Subject = pIn2String(infPro.strSubject)
                 Else
                     If pIn2String(infPro.strSubject) <> "" Then
                         .SummaryProperties.Subject = pIn2String(infPro.strSubject)
@@ -96,9 +95,7 @@ Module basDSOFiledll
                 End If
 
                 If infPro.bolSetSpace = True Then
-                    If pIn2String(infPro.strCategory) <> "" Then
-                        .SummaryProperties.Category = pIn2String(infPro.strCategory)
-                    End If
+                    .SummaryProperties.Category = pIn2String(infPro.strCategory)
                 Else
                     If pIn2String(infPro.strCategory) <> "" Then
                         .SummaryProperties.Category = pIn2String(infPro.strCategory)
@@ -106,9 +103,7 @@ Module basDSOFiledll
                 End If
 
                 If infPro.bolSetSpace = True Then
-                    If pIn2String(infPro.strComments) <> "" Then
-                        .SummaryProperties.Comments = pIn2String(infPro.strComments)
-                    End If
+                    .SummaryProperties.Comments = pIn2String(infPro.strComments)
                 Else
                     If pIn2String(infPro.strComments) <> "" Then
                         .SummaryProperties.Comments = pIn2String(infPro.strComments)
@@ -116,9 +111,7 @@ Module basDSOFiledll
                 End If
 
                 If infPro.bolSetSpace = True Then
-                    If pIn2String(infPro.strAuthor) <> "" Then
-                        .SummaryProperties.Author = pIn2String(infPro.strAuthor)
-                    End If
+                    .SummaryProperties.Author = pIn2String(infPro.strAuthor)
                 Else
                     If pIn2String(infPro.strAuthor) <> "" Then
                         .SummaryProperties.Author = pIn2String(infPro.strAuthor)
@@ -126,9 +119,7 @@ Module basDSOFiledll
                 End If
 
                 If infPro.bolSetSpace = True Then
-                    If pIn2String(infPro.strCompany) <> "" Then
-                        .SummaryProperties.Company = pIn2String(infPro.strCompany)
-                    End If
+                    .SummaryProperties.Company = pIn2String(infPro.strCompany)
                 Else
                     If pIn2String(infPro.strCompany) <> "" Then
                         .SummaryProperties.Company = pIn2String(infPro.strCompany)
@@ -138,11 +129,13 @@ Module basDSOFiledll
                 ' Save runs before Close. If any step throws, the result stays failed and the
                 ' message goes to strErrMsg.
                 .Save()
-                .Close()
                 pDSOSetFileProperty = eRetCode.ok
             End With
         Catch ex As Exception
             infPro.strErrMsg = ex.Message
+        Finally
+            ' Closed also when a step throws.
+            If objInf IsNot Nothing Then objInf.Close()
         End Try
 
     End Function

@@ -202,6 +202,7 @@ Public Class frmExcelList
         objGraph = Me.CreateGraphics
         '
         If mbolGridEventsOn = True Then
+            objGraph.Dispose()
             Exit Sub
         End If
         mbolGridEventsOn = True
@@ -313,6 +314,7 @@ Public Class frmExcelList
         '-----------------------------------------------------------------------
         mbolGridEventsOn = False
         mChangeData = False
+        objGraph.Dispose()
         Exit Sub
     End Sub
 

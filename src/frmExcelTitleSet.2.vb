@@ -719,7 +719,9 @@ Exit_Sub:
             ElseIf Not basComm.pIsDate(TxtYMDUpDateExcel.Text, True) Then
                 vChkMessage = "前回保存日が日付形式として無効です."
             End If
-        ElseIf TxtExtend.Text.Length = 0 Then
+        End If
+        ' The extension is checked whichever date option is chosen.
+        If vChkMessage.Length = 0 And TxtExtend.Text.Length = 0 Then
             vChkMessage = "Excel拡張子が未設定です."
         End If
 

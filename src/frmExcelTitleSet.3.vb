@@ -156,6 +156,7 @@ Partial Public Class frmExcelTitleSet
                 Catch ex As Exception
                 End Try
                 If (File.Exists(strIniFile)) Then
+                    pControlRedrawOn(Me)
                     Return eRetCode.failed
                 End If
             End If

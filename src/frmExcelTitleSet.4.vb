@@ -169,6 +169,9 @@ Partial Public Class frmExcelTitleSet
       bolIsExcelOpen = True
       bolSheetActive = False
       bolFilePropXls = False
+      ' The workbook's properties are read anew for each file, so a file that Excel can't open
+      ' gets none of the previous file's.
+      infXlsDocument = New pinfExlBuiltinDocumentProperties
       lblStatus.Text = (j + 1).ToString("#,##0") & "/" & CStr(intCountTarget.ToString("#,##0") & ":" & strProcCurrentFile)
       objProgressBar.Value = j
       bolReadOnlyCancel = False
@@ -451,6 +454,8 @@ Partial Public Class frmExcelTitleSet
 
       End If
     Next
+    ' Excel is quit also when no file was opened or the run was stopped.
+    excel.Quit()
 
     ' The controls are reset whether the loop ended normally or was stopped.
     lblStatus.Text = ""

@@ -76,6 +76,8 @@ Public Class FileListTests
                 InList(frmMain, Sub(frmList)
                                     Assert.Equal(0, frmList.objGrid.RowCount)
                                     Assert.Equal("0 ファイル", frmList.lblNum.Text)
+                                    frmList.CmdSave.PerformClick()
+                                    Assert.False(frmList.objProgressBar.Visible)
                                 End Sub)
             End Sub)
     End Sub
@@ -107,6 +109,15 @@ Public Class FileListTests
                                     Assert.Equal({"タイトルをクリアします.", "タイトルをクリアします."}, Messages)
                                 End Sub)
                 Assert.Equal("First", ReadProperties(Book("a.xlsx"))(0))
+
+                ' Cleared and saved: the files lose the property.
+                InList(frmMain, Sub(frmList)
+                                    frmList.CmbTitle.SelectedIndex = 0
+                                    Answer(DialogResult.Yes)
+                                    frmList.CmdSetClear.PerformClick()
+                                    frmList.CmdSave.PerformClick()
+                                End Sub)
+                Assert.Equal({"", ""}, {"a.xlsx", "b.xlsx"}.Select(Function(s) If(ReadProperties(Book(s))(0), "")))
             End Sub)
     End Sub
 

@@ -4,6 +4,13 @@ Public Class MainWindowTests
         Return File.ReadAllText(Path.Combine(SettingsRoot, strName, "ControlSetting.ini"))
     End Function
 
+    ' Sets or clears a file's immutable flag, so that not even root can delete it.
+    Private Shared Function Chattr(strFlag As String, strFile As String) As Integer
+        Dim objProcess As Process = Process.Start("chattr", strFlag & " """ & strFile & """")
+        objProcess.WaitForExit()
+        Return objProcess.ExitCode
+    End Function
+
     <Fact>
     Public Sub Start_ShowsVersionSavedNamesAndFieldLists()
         Run(Sub()
@@ -37,6 +44,21 @@ Public Class MainWindowTests
                 Assert.Equal({strFolder}, File.ReadAllLines(Path.Combine(SettingsRoot, "Monthly", "Folder.lst")))
                 Assert.Equal({"sum"}, File.ReadAllLines(Path.Combine(SettingsRoot, "Monthly", "Sheet.lst")))
                 Assert.Equal({"Monthly"}, File.ReadAllLines(Path.Combine(SettingsRoot, "Replace.lst")))
+
+                ' A setting file that can't be deleted is kept, and the window lays out again.
+                Dim strIni As String = Path.Combine(SettingsRoot, "Monthly", "ControlSetting.ini")
+                Assert.Equal(0, Chattr("+i", strIni))
+                frmMain.TxtTitle.Text = "Locked"
+                Try
+                    frmMain.CmdSave.PerformClick()
+                Finally
+                    Chattr("-i", strIni)
+                End Try
+                Assert.Contains("FilePropertyTitle:Report", ReadIni("Monthly"))
+                Dim bolLayout As Boolean = False
+                AddHandler frmMain.Layout, Sub() bolLayout = True
+                frmMain.PerformLayout()
+                Assert.True(bolLayout)
 
                 frmMain.CmbProjectName.Text = "a*b"
                 frmMain.CmdSave.PerformClick()

@@ -37,6 +37,14 @@ Public Class StartTests
                 frmMain.TxtYMDUpDate.Text = "2015/13/40"
                 frmMain.CmdStart.PerformClick()
                 Assert.Equal({"変更条件が未設定です.", "Excel拡張子が未設定です.", "更新日が日付形式として無効です."}, Messages)
+                ' With four valid dates entered the extension is still checked.
+                frmMain.TxtYMDUpDate.Text = "2015/02/03"
+                frmMain.TxtYMDCreateExcel.Text = "2014/05/06"
+                frmMain.TxtYMDUpDateExcel.Text = "2014/07/08"
+                frmMain.TxtExtend.Text = ""
+                frmMain.CmdStart.PerformClick()
+                Assert.Equal("Excel拡張子が未設定です.", Messages.Last())
+                frmMain.TxtExtend.Text = "xlsx"
 
                 frmMain.rdoDateNow.Checked = True
                 Answer(DialogResult.No)
@@ -186,6 +194,30 @@ Public Class StartTests
                 Assert.StartsWith("   Error:", aryLog(Array.IndexOf(aryLog, "File:" & Book("a.xls")) + 1))
                 Assert.Equal("Report", ReadProperties(Book("b.xlsx"))(0))
                 Assert.Equal("no workbook", File.ReadAllText(Book("a.xls")))
+
+                ' With file properties off, Excel can't open d.xlsx while it is broken, and it is
+                ' whole again for DSO: d keeps its own properties, none of b's.
+                MakeBook(Book("d.xlsx"), "Fourth")
+                Dim aryBook As Byte() = File.ReadAllBytes(Book("d.xlsx"))
+                Dim intStep As Integer = 0
+                Dim objTimer As New Timer With {.Interval = 50}
+                AddHandler objTimer.Tick, Sub()
+                                              Dim strLast As String = Log(frmMain).LastOrDefault(Function(s) s.StartsWith("File:"))
+                                              If intStep = 0 AndAlso strLast = "File:" & Book("b.xlsx") Then
+                                                  File.WriteAllText(Book("d.xlsx"), "no workbook")
+                                                  intStep = 1
+                                              ElseIf intStep = 1 AndAlso strLast = "File:" & Book("d.xlsx") Then
+                                                  File.WriteAllBytes(Book("d.xlsx"), aryBook)
+                                                  intStep = 2
+                                              End If
+                                          End Sub
+                objTimer.Start()
+                frmMain.ChkFileProperty.Checked = False
+                Answer(DialogResult.Yes)
+                frmMain.CmdStart.PerformClick()
+                objTimer.Dispose()
+                Assert.Equal(2, intStep)
+                Assert.Equal("Fourth", ReadProperties(Book("d.xlsx"))(0))
             End Sub)
     End Sub
 
