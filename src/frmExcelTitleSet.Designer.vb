@@ -70,10 +70,10 @@ Partial Class frmExcelTitleSet
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.Label21 = New System.Windows.Forms.Label
         Me.TxtPrintRowNum = New System.Windows.Forms.TextBox
-        Me.RadioPortrait = New System.Windows.Forms.RadioButton
-        Me._rdoFitOnePage = New System.Windows.Forms.RadioButton
+        Me.rdoN = New System.Windows.Forms.RadioButton
+        Me.rdo1 = New System.Windows.Forms.RadioButton
         Me.objGroup = New System.Windows.Forms.GroupBox
-        Me.HorizontalRadio = New System.Windows.Forms.RadioButton
+        Me.rdoYoko = New System.Windows.Forms.RadioButton
         Me.rdoTate = New System.Windows.Forms.RadioButton
         Me.ChkSetPrintInfo = New System.Windows.Forms.CheckBox
         Me.objGrpProperty = New System.Windows.Forms.GroupBox
@@ -747,8 +747,8 @@ Partial Class frmExcelTitleSet
         '
         Me.GroupBox1.Controls.Add(Me.Label21)
         Me.GroupBox1.Controls.Add(Me.TxtPrintRowNum)
-        Me.GroupBox1.Controls.Add(Me.RadioPortrait)
-        Me.GroupBox1.Controls.Add(Me._rdoFitOnePage)
+        Me.GroupBox1.Controls.Add(Me.rdoN)
+        Me.GroupBox1.Controls.Add(Me.rdo1)
         Me.GroupBox1.Location = New System.Drawing.Point(148, 19)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(403, 41)
@@ -774,31 +774,31 @@ Partial Class frmExcelTitleSet
         Me.TxtPrintRowNum.Size = New System.Drawing.Size(34, 20)
         Me.TxtPrintRowNum.TabIndex = 128
         '
-        'RadioPortrait
+        'rdoN
         '
-        Me.RadioPortrait.AutoSize = True
-        Me.RadioPortrait.Checked = True
-        Me.RadioPortrait.Location = New System.Drawing.Point(124, 19)
-        Me.RadioPortrait.Name = "rdoN"
-        Me.RadioPortrait.Size = New System.Drawing.Size(128, 17)
-        Me.RadioPortrait.TabIndex = 127
-        Me.RadioPortrait.TabStop = True
-        Me.RadioPortrait.Text = "ページ数にあわせる("
-        Me.RadioPortrait.UseVisualStyleBackColor = True
+        Me.rdoN.AutoSize = True
+        Me.rdoN.Checked = True
+        Me.rdoN.Location = New System.Drawing.Point(124, 19)
+        Me.rdoN.Name = "rdoN"
+        Me.rdoN.Size = New System.Drawing.Size(128, 17)
+        Me.rdoN.TabIndex = 127
+        Me.rdoN.TabStop = True
+        Me.rdoN.Text = "ページ数にあわせる("
+        Me.rdoN.UseVisualStyleBackColor = True
         '
-        '_rdoFitOnePage
+        'rdo1
         '
-        Me._rdoFitOnePage.AutoSize = True
-        Me._rdoFitOnePage.Location = New System.Drawing.Point(14, 19)
-        Me._rdoFitOnePage.Name = "rdo1"
-        Me._rdoFitOnePage.Size = New System.Drawing.Size(91, 17)
-        Me._rdoFitOnePage.TabIndex = 126
-        Me._rdoFitOnePage.Text = "強制1ページ"
-        Me._rdoFitOnePage.UseVisualStyleBackColor = True
+        Me.rdo1.AutoSize = True
+        Me.rdo1.Location = New System.Drawing.Point(14, 19)
+        Me.rdo1.Name = "rdo1"
+        Me.rdo1.Size = New System.Drawing.Size(91, 17)
+        Me.rdo1.TabIndex = 126
+        Me.rdo1.Text = "強制1ページ"
+        Me.rdo1.UseVisualStyleBackColor = True
         '
         'objGroup
         '
-        Me.objGroup.Controls.Add(Me.HorizontalRadio)
+        Me.objGroup.Controls.Add(Me.rdoYoko)
         Me.objGroup.Controls.Add(Me.rdoTate)
         Me.objGroup.Location = New System.Drawing.Point(16, 19)
         Me.objGroup.Name = "objGroup"
@@ -807,17 +807,17 @@ Partial Class frmExcelTitleSet
         Me.objGroup.TabStop = False
         Me.objGroup.Text = "印刷の向き"
         '
-        'HorizontalRadio
+        'rdoYoko
         '
-        Me.HorizontalRadio.AutoSize = True
-        Me.HorizontalRadio.Checked = True
-        Me.HorizontalRadio.Location = New System.Drawing.Point(73, 18)
-        Me.HorizontalRadio.Name = "rdoYoko"
-        Me.HorizontalRadio.Size = New System.Drawing.Size(38, 17)
-        Me.HorizontalRadio.TabIndex = 124
-        Me.HorizontalRadio.TabStop = True
-        Me.HorizontalRadio.Text = "横"
-        Me.HorizontalRadio.UseVisualStyleBackColor = True
+        Me.rdoYoko.AutoSize = True
+        Me.rdoYoko.Checked = True
+        Me.rdoYoko.Location = New System.Drawing.Point(73, 18)
+        Me.rdoYoko.Name = "rdoYoko"
+        Me.rdoYoko.Size = New System.Drawing.Size(38, 17)
+        Me.rdoYoko.TabIndex = 124
+        Me.rdoYoko.TabStop = True
+        Me.rdoYoko.Text = "横"
+        Me.rdoYoko.UseVisualStyleBackColor = True
         '
         'rdoTate
         '
@@ -1445,10 +1445,10 @@ Partial Class frmExcelTitleSet
     Friend WithEvents CmbPos As System.Windows.Forms.ComboBox
     Friend WithEvents CmbMoji As System.Windows.Forms.ComboBox
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents RadioPortrait As System.Windows.Forms.RadioButton
-    Friend WithEvents _rdoFitOnePage As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoN As System.Windows.Forms.RadioButton
+    Friend WithEvents rdo1 As System.Windows.Forms.RadioButton
     Friend WithEvents objGroup As System.Windows.Forms.GroupBox
-    Friend WithEvents HorizontalRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoYoko As System.Windows.Forms.RadioButton
     Friend WithEvents rdoTate As System.Windows.Forms.RadioButton
     Friend WithEvents TxtHeaderRight As System.Windows.Forms.TextBox
     Friend WithEvents TxtHeaderLeft As System.Windows.Forms.TextBox

@@ -774,8 +774,8 @@ Exit_Sub:
         TxtYMDUpDateExcel.Text = ""
         ChkSetPrintInfo.Checked = False	   '更新しない
         ChkSetHeaderFotter.Checked = False	   '更新しない
-        HorizontalRadio.Checked = True	   '文字列の印字方向(0：縦書き、１：横書き)
-        RadioPortrait.Checked = True	   '拡大縮小印刷(0：拡大縮小しない(自動）、１：拡大縮小する)
+        rdoYoko.Checked = True	   '文字列の印字方向(0：縦書き、１：横書き)
+        rdoN.Checked = True	   '拡大縮小印刷(0：拡大縮小しない(自動）、１：拡大縮小する)
         TxtHeaderLeft.Text = ""	   'ヘッダー(上・左)
         TxtHeaderCenter.Text = ""	   'ヘッダー中央)
         TxtHeaderRight.Text = ""	   'ヘッダー(上・右)

@@ -106,12 +106,12 @@ Partial Public Class frmExcelTitleSet
                                 ' Each orientation key sets both radios, so whichever of rdoTate
                                 ' and rdoYoko comes later in the file decides. The writer puts
                                 ' rdoYoko after rdoTate.
-                                Case "rdoTate:" : rdoTate.Checked = Bln : HorizontalRadio.Checked = Not Bln
-                                Case "rdoYoko:" : HorizontalRadio.Checked = Bln : rdoTate.Checked = Not Bln
+                                Case "rdoTate:" : rdoTate.Checked = Bln : rdoYoko.Checked = Not Bln
+                                Case "rdoYoko:" : rdoYoko.Checked = Bln : rdoTate.Checked = Not Bln
                                 ' The fit pair works the same way. The writer puts rdo1 after
                                 ' rdoN, so rdo1 has the last word when both are present.
-                                Case "rdo1:" : _rdoFitOnePage.Checked = Bln : RadioPortrait.Checked = Not Bln
-                                Case "rdoN:" : RadioPortrait.Checked = Bln : _rdoFitOnePage.Checked = Not Bln
+                                Case "rdo1:" : rdo1.Checked = Bln : rdoN.Checked = Not Bln
+                                Case "rdoN:" : rdoN.Checked = Bln : rdo1.Checked = Not Bln
                                 Case "SetPrintInfo:" : ChkSetPrintInfo.Checked = Bln
                                 Case "SetHeaderFotter:" : ChkSetHeaderFotter.Checked = Bln
                                 Case "PrintRowNum:" : TxtPrintRowNum.Text = Num.ToString()
@@ -200,9 +200,9 @@ Partial Public Class frmExcelTitleSet
                 sw.Write("SetPrintInfo:" & ChkSetPrintInfo.Checked.ToString() & vbNewLine)
                 sw.Write("SetHeaderFotter:" & ChkSetHeaderFotter.Checked.ToString() & vbNewLine)
                 sw.Write("rdoTate:" & rdoTate.Checked.ToString() & vbNewLine)
-                sw.Write("rdoYoko:" & HorizontalRadio.Checked.ToString() & vbNewLine)
-                sw.Write("rdoN:" & RadioPortrait.Checked.ToString() & vbNewLine)
-                sw.Write("rdo1:" & _rdoFitOnePage.Checked.ToString() & vbNewLine)
+                sw.Write("rdoYoko:" & rdoYoko.Checked.ToString() & vbNewLine)
+                sw.Write("rdoN:" & rdoN.Checked.ToString() & vbNewLine)
+                sw.Write("rdo1:" & rdo1.Checked.ToString() & vbNewLine)
                 sw.Write("PrintRowNum:" & TxtPrintRowNum.Text.ToString() & vbNewLine)
                 ' This reverses the read-side swap. A raw newline would split the value, and the
                 ' rest would be read as a separate line with its own key.

@@ -57,7 +57,7 @@ Partial Public Class frmExcelTitleSet
     Dim strNowDate As String = Format(Now, "yyyy/MM/dd")
     Dim bolIsExcelOpen As Boolean = False
     Dim bolPirntLayoutTate As Boolean = rdoTate.Checked
-    Dim bolPirntLayoutFit As Boolean = _rdoFitOnePage.Checked
+    Dim bolPirntLayoutFit As Boolean = rdo1.Checked
     Dim strProcCurrentFile As String = ""
     Dim intCount As Integer = 0
     Dim intCountTarget As Integer = 0
