@@ -22,7 +22,7 @@ Module basDSOFiledll
     ''' Returns ok only if pChk_File passes, the file opens and Title is not Nothing. Otherwise
     ''' failed, with strErrMsg set only on an exception.
     ''' </summary>
-    Public Function pDSOGetFileProperty(ByVal strfile As String, ByRef rinfRro As pinfDSOFile) As eRetCode
+    Public Function pDSOGetFileProperty(ByVal strfile As String, ByRef rinfPro As pinfDSOFile) As eRetCode
         pDSOGetFileProperty = eRetCode.failed
 
         pRetVal = pChk_File(strfile)
@@ -39,22 +39,22 @@ Module basDSOFiledll
                 ' If Title reads Nothing, no field is touched and the result stays failed.
                 If IsNothing(.SummaryProperties.Title) = False Then
 
-                    rinfRro.strTitle = pIn2String(.SummaryProperties.Title)
-                    rinfRro.strSubject = pIn2String(.SummaryProperties.Subject)
-                    rinfRro.strCategory = pIn2String(.SummaryProperties.Category)
-                    rinfRro.strComments = pIn2String(.SummaryProperties.Comments)
-                    rinfRro.strAuthor = pIn2String(.SummaryProperties.Author)
-                    rinfRro.strCompany = pIn2String(.SummaryProperties.Company)
-                    rinfRro.strApplicationName = pIn2String(.SummaryProperties.ApplicationName)
+                    rinfPro.strTitle = pIn2String(.SummaryProperties.Title)
+                    rinfPro.strSubject = pIn2String(.SummaryProperties.Subject)
+                    rinfPro.strCategory = pIn2String(.SummaryProperties.Category)
+                    rinfPro.strComments = pIn2String(.SummaryProperties.Comments)
+                    rinfPro.strAuthor = pIn2String(.SummaryProperties.Author)
+                    rinfPro.strCompany = pIn2String(.SummaryProperties.Company)
+                    rinfPro.strApplicationName = pIn2String(.SummaryProperties.ApplicationName)
                     'Application Name
-                    If InStr(rinfRro.strApplicationName, "Microsoft") > 0 Then
-                        rinfRro.strApplicationName = Replace(rinfRro.strApplicationName, "Microsoft", "")
+                    If InStr(rinfPro.strApplicationName, "Microsoft") > 0 Then
+                        rinfPro.strApplicationName = Replace(rinfPro.strApplicationName, "Microsoft", "")
                     End If
                     pDSOGetFileProperty = eRetCode.ok
                 End If
             End With
         Catch ex As Exception
-            rinfRro.strErrMsg = ex.Message
+            rinfPro.strErrMsg = ex.Message
         Finally
             ' Closed also when a read throws.
             If infDso IsNot Nothing Then infDso.Close()

@@ -138,7 +138,7 @@ Err_EndSub:
 Exit_Sub:
     End Sub
 
-    Private Sub frmExcelHeaderFooter_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmExcelTitleSet_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Runs on every close path, so the window geometry and the project list are always stored.
         basCommForm.pGetSaveFormSetting(basComm.eGetSave.eSave, Me, True, False, True, False, False, False)
         GetSetProjectNameList(basComm.eGetSave.eSave)   'プロジェクト名のリストを保存
@@ -192,7 +192,7 @@ Exit_Sub:
     End Sub
 #End Region
 
-    Private Sub frmExcelHeaderFooter_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmExcelTitleSet_Load(sender As Object, e As EventArgs) Handles Me.Load
         'フォームの幅、高さ、位置を復元する
         basCommForm.pGetSaveFormSetting(basComm.eGetSave.eGet, Me, False, False, True, False, False, False)
 
@@ -339,7 +339,7 @@ Exit_Sub:
 
     End Sub
 
-    Private Sub CmdSetMoji_Click(sender As Object, e As EventArgs) Handles CmbMoji.SelectedIndexChanged
+    Private Sub CmbMoji_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbMoji.SelectedIndexChanged
 
     End Sub
 
@@ -462,7 +462,7 @@ Exit_Sub:
     End Sub
 
 
-    Private Sub CmdSetMoji_Click_1(sender As Object, e As EventArgs) Handles CmdSetMoji.Click
+    Private Sub CmdSetMoji_Click(sender As Object, e As EventArgs) Handles CmdSetMoji.Click
         Dim bolUpdate As Boolean = False
         Dim objTxt As TextBox = Nothing
 

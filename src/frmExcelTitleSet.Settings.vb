@@ -260,8 +260,8 @@ Partial Public Class frmExcelTitleSet
         Dim PATH As String = pAdd_PathFile(pGetPath2NasubyAppSettingExeRoute(), strName)          '格納パス
         ' Folder.lst holds one entry per line in the project folder.
         Dim strFile As String = ""   'リストファイル
-        Dim sr As StreamWriter
-        Dim src As StreamReader
+        Dim sw As StreamWriter
+        Dim sr As StreamReader
         Dim Msg As String = ""
 
         ' FILE
@@ -275,13 +275,13 @@ Partial Public Class frmExcelTitleSet
             If (File.Exists(strFile) = False) Then
                 Exit Sub
             End If
-            src = New StreamReader(strFile)
+            sr = New StreamReader(strFile)
             ' EOF以外ループ
             Try
 
                 Do
 
-                    Msg = src.ReadLine()
+                    Msg = sr.ReadLine()
 
                     ' Blank lines and the final Nothing from ReadLine are both skipped, since VB
                     ' treats Nothing as equal to "".
@@ -291,7 +291,7 @@ Partial Public Class frmExcelTitleSet
 
                 Loop Until Msg Is Nothing
 
-                src.Close()
+                sr.Close()
 
             Catch ex As Exception
                 Debug.Print(ex.Message)
@@ -314,7 +314,7 @@ Partial Public Class frmExcelTitleSet
             '書き込み
             If (1 = 1) Then
                 ' 開く
-                sr = New StreamWriter(strFile, False)
+                sw = New StreamWriter(strFile, False)
 
                 Try
 
@@ -332,11 +332,11 @@ Partial Public Class frmExcelTitleSet
                             Continue For
                         End If
 
-                        sr.WriteLine(Msg)
+                        sw.WriteLine(Msg)
 
                     Next ptr
 
-                    sr.Close()
+                    sw.Close()
 
                 Catch ex As Exception
                     Debug.Print(ex.Message)
@@ -361,8 +361,8 @@ Partial Public Class frmExcelTitleSet
         Dim PATH As String = pAdd_PathFile(pGetPath2NasubyAppSettingExeRoute(), strName)          '格納パス
         ' This follows the same layout as the folder list, using Sheet.lst and LstSheet.
         Dim strFile As String = ""   'リストファイル
-        Dim sr As StreamWriter
-        Dim src As StreamReader
+        Dim sw As StreamWriter
+        Dim sr As StreamReader
         Dim Msg As String = ""
 
         ' FILE
@@ -376,13 +376,13 @@ Partial Public Class frmExcelTitleSet
             If (File.Exists(strFile) = False) Then
                 Exit Sub
             End If
-            src = New StreamReader(strFile)
+            sr = New StreamReader(strFile)
             ' EOF以外ループ
             Try
 
                 Do
 
-                    Msg = src.ReadLine()
+                    Msg = sr.ReadLine()
 
                     If Msg <> "" Then
                         pAddListBoxItem(Msg, LstSheet, True, False, True, False, False, False, True)
@@ -390,7 +390,7 @@ Partial Public Class frmExcelTitleSet
 
                 Loop Until Msg Is Nothing
 
-                src.Close()
+                sr.Close()
 
             Catch ex As Exception
                 Debug.Print(ex.Message)
@@ -411,7 +411,7 @@ Partial Public Class frmExcelTitleSet
             '書き込み
             If (1 = 1) Then
                 ' 開く
-                sr = New StreamWriter(strFile, False)
+                sw = New StreamWriter(strFile, False)
 
                 Try
 
@@ -428,11 +428,11 @@ Partial Public Class frmExcelTitleSet
                             Continue For
                         End If
 
-                        sr.WriteLine(Msg)
+                        sw.WriteLine(Msg)
 
                     Next ptr
 
-                    sr.Close()
+                    sw.Close()
 
                 Catch ex As Exception
                     Debug.Print(ex.Message)
@@ -455,8 +455,8 @@ Partial Public Class frmExcelTitleSet
         ' Replace.lst sits at the settings root, not in a project folder, so the project name list
         ' is shared by all projects.
         Dim strFile As String = ""   'リストファイル
-        Dim sr As StreamWriter
-        Dim src As StreamReader
+        Dim sw As StreamWriter
+        Dim sr As StreamReader
         Dim Msg As String = ""
 
         ' FILE
@@ -471,13 +471,13 @@ Partial Public Class frmExcelTitleSet
             CmbProjectName.Items.Add(mMSG_NEW)
 
             If (File.Exists(strFile)) Then
-                src = New StreamReader(strFile)
+                sr = New StreamReader(strFile)
                 ' EOF以外ループ
                 Try
 
                     Do
 
-                        Msg = src.ReadLine()
+                        Msg = sr.ReadLine()
 
                         If Msg <> "" Then
                             pAddComboBoxItem(Msg, CmbProjectName, True, False, False)
@@ -485,7 +485,7 @@ Partial Public Class frmExcelTitleSet
 
                     Loop Until Msg Is Nothing
 
-                    src.Close()
+                    sr.Close()
 
                 Catch ex As Exception
                     Debug.Print(ex.Message)
@@ -509,7 +509,7 @@ Partial Public Class frmExcelTitleSet
             '書き込み
             If (1 = 1) Then
                 ' 開く
-                sr = New StreamWriter(strFile, False)
+                sw = New StreamWriter(strFile, False)
 
                 Try
 
@@ -527,11 +527,11 @@ Partial Public Class frmExcelTitleSet
                             Continue For
                         End If
 
-                        sr.WriteLine(Msg)
+                        sw.WriteLine(Msg)
 
                     Next ptr
 
-                    sr.Close()
+                    sw.Close()
 
                 Catch ex As Exception
                     Debug.Print(ex.Message)
