@@ -6,8 +6,8 @@ Public Class frmExcelList
     '
     Private Const COL_NO As Integer = 0        'No
     ''' <summary>
-    ''' These indices must match the order of Columns.Add in GridIni. GridIni freezes Columns(4) by
-    ''' literal number, which equals COL_ファイル名.
+    ''' These indices must match the order of Columns.Add in GridIni, which freezes the columns up
+    ''' to COL_ファイル名.
     ''' </summary>
     Private Const COL_変更 As Integer = 1      '変更
     Private Const COL_取得 As Integer = 2      '取得
@@ -309,7 +309,7 @@ Public Class frmExcelList
             End Select
         Next
         'ファイル名まで固定
-        objGrid.Columns(4).Frozen = True
+        objGrid.Columns(COL_ファイル名).Frozen = True
         Call System.Windows.Forms.Application.DoEvents()
         '-----------------------------------------------------------------------
         mbolGridEventsOn = False
