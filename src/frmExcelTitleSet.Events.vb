@@ -181,7 +181,7 @@ Exit_Sub:
                 Case "."c
                 ' Backspace is Chr(8). It must pass, or a numeric box could not be edited with the
                 ' keyboard.
-                Case Convert.ToChar(Keys.Back).ToString()
+                Case Convert.ToChar(Keys.Back)
                     '制御文字
                 Case Else
                     '上記以外
@@ -470,10 +470,6 @@ Exit_Sub:
             GoTo Exit_Sub
         End If
         If CmbMoji.SelectedIndex = -1 Then
-            GoTo Exit_Sub
-        End If
-
-        If basComm.pIn2String(CmbMoji.SelectedIndex, False, "") = "" Then
             GoTo Exit_Sub
         End If
 
@@ -859,9 +855,6 @@ Exit_Sub:
             GoTo Exit_Try
         End If
 
-        If basComm.pIn2String((CmbPos.SelectedIndex = -1), False, "") = "" Then
-            GoTo Exit_Try
-        End If
         Select Case basComm.pIn2String(CmbPos.SelectedItem, False, "")
             Case mMSG_HEADER_RIGHT
                 objTxt = TxtHeaderRight

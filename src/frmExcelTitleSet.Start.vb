@@ -172,7 +172,7 @@ Partial Public Class frmExcelTitleSet
       ' The workbook's properties are read anew for each file, so a file that Excel can't open
       ' gets none of the previous file's.
       infXlsDocument = New pinfExlBuiltinDocumentProperties
-      lblStatus.Text = (j + 1).ToString("#,##0") & "/" & CStr(intCountTarget.ToString("#,##0") & ":" & strProcCurrentFile)
+      lblStatus.Text = (j + 1).ToString("#,##0") & "/" & intCountTarget.ToString("#,##0") & ":" & strProcCurrentFile
       objProgressBar.Value = j
       bolReadOnlyCancel = False
       Application.DoEvents()
@@ -207,7 +207,7 @@ Partial Public Class frmExcelTitleSet
          (bolHF = True) Or
          (bolFileDate = True) Then
 
-        retCode = pOpenExcel(excel, strProcCurrentFile, False, CStr(strReadPassword), False)
+        retCode = pOpenExcel(excel, strProcCurrentFile, False, strReadPassword, False)
         If retCode = eRetCode.failed Then
         Else
 
