@@ -121,9 +121,9 @@ Public Class StartTests
                     Assert.Equal({"Report", "Sato", "Kaisha"}, ReadProperties(Book(strFile)))
                     Assert.Equal(New Date(2015, 2, 3), File.GetLastWriteTime(Book(strFile)))
                 Next
-                Dim objBook = CType(OpenBook(Book("b.xlsx")), NPOI.XSSF.UserModel.XSSFWorkbook).GetProperties().CoreProperties
-                Assert.Equal(New Date(2014, 5, 6), objBook.Created.Value.Date)
-                Assert.Equal(New Date(2014, 7, 8), objBook.Modified.Value.Date)
+                Dim objCore = CType(OpenBook(Book("b.xlsx")), NPOI.XSSF.UserModel.XSSFWorkbook).GetProperties().CoreProperties
+                Assert.Equal(New Date(2014, 5, 6), objCore.Created.Value.Date)
+                Assert.Equal(New Date(2014, 7, 8), objCore.Modified.Value.Date)
             End Sub)
     End Sub
 
